@@ -94,7 +94,7 @@ Module Module1
 
         ' Overwrites indices 1 and 2 with the two Oldsmobiles, and the count stays 7. The
         ' index plus the source count must fit inside list1.
-        list1.SetRange(1, list2.GetRange(0, 2))
+        list1.SetRange(1, list2.GetRange(0, 2).ToArray)
         Console.Write(ControlChars.NewLine + "After SetRange" + ControlChars.NewLine)
 
         For Each currentCar In list1
