@@ -42,7 +42,7 @@ namespace WindowsServiceExample.Tests
             var installer = (Installer)Activator.CreateInstance(type);
             Assert.IsType<ServiceProcessInstaller>(installer.Installers[0]);
             var serviceInstaller = Assert.IsType<ServiceInstaller>(installer.Installers[1]);
-            Assert.Equal(new Service1().ServiceName, serviceInstaller.ServiceName);
+            Assert.Equal("Service1", serviceInstaller.ServiceName);
             Assert.Equal("PELROTRA Windows Service", serviceInstaller.DisplayName);
             Assert.Equal(ServiceStartMode.Automatic, serviceInstaller.StartType);
         }
