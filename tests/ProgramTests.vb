@@ -47,6 +47,11 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub CaseSelectWithoutANameSaysSo()
+        Assert.Equal("You entered nothing" & vbLf, Run("CaseSelect"))
+    End Sub
+
+    <Fact>
     Public Sub ListDictionaryKeepsInsertionOrderAndFindsByKey()
         Dim output As String = Run("listdictionaryvb")
         Assert.Contains("Loop through the Keys" & vbLf & "Cutlass Supreme" & vbLf & "Cutlass Supreme Broughm" & vbLf & "Prism" & vbLf, output)
@@ -143,9 +148,8 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
-    Public Sub IfThenElseNeedsAnArgument()
-        Dim ex As TargetInvocationException = Assert.Throws(Of TargetInvocationException)(Function() Run("IfThenElse"))
-        Assert.IsType(Of IndexOutOfRangeException)(ex.InnerException)
+    Public Sub IfThenElseWithoutANameSaysSo()
+        Assert.Equal("Nothing was entered." & vbLf, Run("IfThenElse"))
     End Sub
 
     <Fact>

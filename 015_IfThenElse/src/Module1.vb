@@ -1,10 +1,12 @@
 Module Module1
 
     ''' <summary>
-    ''' Needs at least one argument; with none, CmdArgs(0) throws IndexOutOfRangeException.
+    ''' Answers the first argument; with none, says that nothing was entered.
     ''' </summary>
     Sub Main(ByVal CmdArgs() As String)
-        If CmdArgs(0).ToString() = "moe" Then
+        If CmdArgs.Length = 0 Then
+            System.Console.WriteLine("Nothing was entered.")
+        ElseIf CmdArgs(0).ToString() = "moe" Then
             System.Console.WriteLine("Moe was entered.")
         ElseIf CmdArgs(0).ToString() = "larry" Then
             System.Console.WriteLine("Larry was entered.")
