@@ -56,9 +56,10 @@ Public Class EventLogReader
         Return New EventLogReader.EventLogReaderEnumerator(Me)
     End Function
 
-    ' Dispose - calls GC.SuppressFinalize, so that the
+    ' Dispose - closes the event log and calls GC.SuppressFinalize, so that the
     '           finalizer is never called
     Public Sub Dispose() Implements IDisposable.Dispose
+        el.Close()
         ' Take yourself off the Finalization queue
         ' to prevent finalization code for this object
         ' from executing a second time.
@@ -93,8 +94,8 @@ Public Class EventLogReader
                 currentIndex += 1
                 Return True
             End If
-            ' Reaching the end calls parent.Dispose, which here only suppresses finalization; the
-            ' EventLog stays open, so Reset and MoveNext can run again.
+            ' Reaching the end calls parent.Dispose, which closes the EventLog; reading it again
+            ' reopens it, so Reset and MoveNext can run again.
             parent.Dispose()
             Return False
         End Function

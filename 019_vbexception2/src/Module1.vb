@@ -5,6 +5,7 @@ Module Module1
         Try
             ' FileMode.Open throws rather than creating the file when it is missing.
             Dim fs As New System.IO.FileStream("c:\lvs.txt", IO.FileMode.Open)
+            fs.Close()
 
         Catch ex As System.Exception
             Dim s As String = ex.Message

@@ -8,9 +8,10 @@ Module Module1
             Try
                 ' CreateNew throws IOException if the file exists.
                 Dim outputStream As New System.IO.FileStream("c:\projects\vbexception\sample.txt", System.IO.FileMode.CreateNew)
+                outputStream.Close()
             Catch notFoundEx As System.IO.FileNotFoundException
                 System.Console.Write("Oops, wrong file")
-            Catch ioEx As System.IO.IOException
+            Catch ioEx As System.IO.IOException When System.IO.File.Exists("c:\projects\vbexception\sample.txt")
                 System.Console.Write("The file already exists!" & vbCrLf)
                 ' The Finally line prints before the outer handler receives this.
                 Throw New System.IO.IOException("That file already exists on the hard drive!" & vbCrLf)
