@@ -3,7 +3,6 @@ using System.Diagnostics;
 using System.Runtime.CompilerServices;
 using System.ServiceProcess;
 using System.Timers;
-using Microsoft.VisualBasic;
 
 namespace WindowsServiceExample
 {
