@@ -3,9 +3,6 @@ Imports System.Diagnostics
 
 Module Module1
 Sub Main()
-    ' For boolean comparisons
-    Dim [TRUE] As Boolean = True
-
     ' Create a new instance of the EventLogReader class.
     Dim objELR As New EventLogReader("Application")
 
@@ -23,7 +20,7 @@ Sub Main()
 
     ' Manually iterate through the collection using the
     ' IEnumerator.MoveNext method and the Current property.
-    If objELRE.MoveNext = [TRUE] Then
+    If objELRE.MoveNext Then
         Dim currEventLogEntry As EventLogEntry
         ' Current is typed Object, so this assignment needs Option Strict Off.
         currEventLogEntry = objELRE.Current
@@ -32,7 +29,7 @@ Sub Main()
 
     i = 0
     For i = 0 To 9
-        If objELRE.MoveNext = [TRUE] Then
+        If objELRE.MoveNext Then
             Dim currEventLogEntry As EventLogEntry
             currEventLogEntry = DirectCast(objELRE.Current, EventLogEntry)
             Console.Write(i.ToString + " - " + currEventLogEntry.EventID.ToString + " : " + currEventLogEntry.TimeGenerated.ToLongTimeString + ControlChars.NewLine)
