@@ -9,7 +9,7 @@ Module Module1
         Dim key As String
         ' Peek leaves "Bob" queued, so the loop still removes him first.
         Console.Write("First element: " & myQueue.Peek())
-        While CInt(myQueue.Count) <> 0
+        While myQueue.Count <> 0
             ' The non-generic Queue returns Object, so CStr restores the string.
             key = CStr(myQueue.Dequeue())
             Console.Write("The next victim of FIFO: " & key)
