@@ -8,7 +8,6 @@ Module Module1
             fs.Close()
 
         Catch ex As System.Exception
-            Dim s As String = ex.Message
             System.Console.Write("The error was " & ex.Message)
         End Try
 
