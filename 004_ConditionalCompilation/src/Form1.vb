@@ -13,7 +13,7 @@ Public Class Form1
         'Add any initialization after the InitializeComponent() call
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTest.Click
+    Private Sub btnTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTest.Click
         Const MyConstant As Boolean = False
         txtMessage.Text &= "Demo" & vbCrLf
 
